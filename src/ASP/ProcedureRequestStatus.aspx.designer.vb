@@ -7,6 +7,7 @@ Namespace ASP
 
     Public Class ns_procedurerequeststatus_aspx
         Inherits Global.NS_ProcedureRequestStatus
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object

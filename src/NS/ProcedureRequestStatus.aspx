@@ -3,6 +3,7 @@
 <!DOCTYPE html>
 <html>
 <head>
+    <script src="../Script/jquery.js" type="text/javascript"></script>
     <script src="../Script/moment.js" type="text/javascript"></script>
     <script src="../Script/JsVariables.js" type="text/javascript"></script>
     <script src="../Script/chosen.jquery.min.js" type="text/javascript"></script>
