@@ -575,7 +575,6 @@ Partial Class NS_ProcedureRequestStatus
                 RunScript("$('#txtPatientID').val('" & HttpUtility.JavaScriptStringEncode(txtPatientID.Value) & "');", False)
             End If
 
-            txtPatientName.Value = txtPatientName.Value.Replace("'", "''")
             If txtDateFrom.Value <> "" Then
                 If genFun.ConvertToDate(txtDateFrom.Value.Trim, dtFrom, "dd/MM/yyyy") = False Then
                     RunScript("ShowError('Error','Invalid From Date');", False)

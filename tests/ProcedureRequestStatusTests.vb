@@ -89,9 +89,11 @@ Public Class ProcedureRequestStatusTests
         Assert.Equal({"2", "MR00000002", "Mary Thomas", "Chest X-Ray", "Result Completed", ""}, Rows(html)(4).Take(6))
     End Sub
 
-    <Fact>
-    Public Sub Search_FromRpt_FillsThePendingList()
-        Dim pending = Rows(Search(SignedInClient(), "?From=RPT"), "<table width='100%'")
+    <Theory>
+    <InlineData("")>
+    <InlineData("d'souza")>
+    Public Sub Search_FromRpt_FillsThePendingList(name As String)
+        Dim pending = Rows(Search(SignedInClient(), "?From=RPT", "txtPatientName", name), "<table width='100%'")
         Assert.Equal({"Sl#", "Patient No", "Patient Name", "Procedure", "Status", "Prescribed Date", "Billed Date"}, pending(0))
         Assert.Equal({"1", "MR00000001", "John D'Souza", "Complete Blood Count", "Result Pending"}, pending(1).Take(5))
         Assert.Equal({"(1) White Cell Count", "Result Pending"}, pending(2).Skip(3).Take(2))
