@@ -251,25 +251,25 @@ Partial Class NS_ProcedureRequestStatus
                             sb.AppendLine("<td style='white-space:initial'><label id='slindx'>" & mainIndx & "</label>")
                             sb.AppendLine("</td>")
                             If Request("From") = "RPT" Then
-                                sb.AppendLine("<td style='white-space:initial' class='rptState'>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td style='white-space:initial' class='rptState'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             Else
-                                sb.AppendLine("<td style='white-space:initial'>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td style='white-space:initial;width:10%'>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td style='white-space:initial'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td style='white-space:initial;width:10%'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             End If
-                            sb.AppendLine("<td style='font-weight:bold;white-space:initial'>" & row("PDC_DESC"))
+                            sb.AppendLine("<td style='font-weight:bold;white-space:initial'>" & HttpUtility.HtmlEncode(row("PDC_DESC")))
                             sb.AppendLine("<input type='hidden' id='hdnBillSerial' value='" & row("BMC_SLNO") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnBmcCount'  value='" & row("BMC_CNT") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnProcCode' value='" & row("pd_code") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnProcCodeSub' value='' />")
                             sb.AppendLine("<input type='hidden' id='hdnScanNo' value='" & row("SCAN_NO") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnType' value='" & row("TYPE") & "' />")
-                            sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & row("ptc_ptname").ToString & "' data-mobile='" & row("ptc_Mobile").ToString & "' data-sex='" & row("ptc_Sex").ToString & "' data-age='" & row("ptAge").ToString & "' value='" & row("pt_no").ToString & "' />")
+                            sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & HttpUtility.HtmlEncode(row("ptc_ptname").ToString) & "' data-mobile='" & HttpUtility.HtmlEncode(row("ptc_Mobile").ToString) & "' data-sex='" & HttpUtility.HtmlEncode(row("ptc_Sex").ToString) & "' data-age='" & HttpUtility.HtmlEncode(row("ptAge").ToString) & "' value='" & HttpUtility.HtmlEncode(row("pt_no").ToString) & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnItemType' value='G' />")
                             sb.AppendLine("<input type='hidden' id='hdnStatus' value='" & row("TSC_CHECKED") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnDocCode' value='" & row("DoCode") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnReject' value='" & row("REJECTSTATUS") & "' />")
-                            sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & row("REJECTREASON") & "' />")
+                            sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & HttpUtility.HtmlEncode(row("REJECTREASON")) & "' />")
                             sb.AppendLine("</td>")
                             If IsDBNull(row("REJECTSTATUS")) = False Then
                                 sb.AppendLine("<td style='white-space:initial;width:8%'>" & row("REJECTSTATUS") & "</td>")
@@ -324,25 +324,25 @@ Partial Class NS_ProcedureRequestStatus
                             sb.AppendLine("<td style='white-space:initial'><label id='slindx'>" & mainIndx & "</label>")
                             sb.AppendLine("</td>")
                             If Request("From") = "RPT" Then
-                                sb.AppendLine("<td style='white-space:initial' class='rptState'>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td style='white-space:initial' class='rptState'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             Else
-                                sb.AppendLine("<td style='white-space:initial'>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td style='white-space:initial;width:10%'>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td style='white-space:initial'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td style='white-space:initial;width:10%'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             End If
-                            sb.AppendLine("<td style='font-weight:bold;white-space:initial'>" & row("PDC_DESC"))
+                            sb.AppendLine("<td style='font-weight:bold;white-space:initial'>" & HttpUtility.HtmlEncode(row("PDC_DESC")))
                             sb.AppendLine("<input type='hidden' id='hdnBillSerial' value='" & row("BMC_SLNO") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnBmcCount'  value='" & row("BMC_CNT") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnProcCode' value='" & row("pd_code") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnProcCodeSub' value='' />")
                             sb.AppendLine("<input type='hidden' id='hdnScanNo' value='" & row("SCAN_NO") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnType' value='" & row("TYPE") & "' />")
-                            sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & row("ptc_ptname").ToString & "' data-mobile='" & row("ptc_Mobile").ToString & "' data-sex='" & row("ptc_Sex").ToString & "' data-age='" & row("ptAge").ToString & "' value='" & row("pt_no").ToString & "' />")
+                            sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & HttpUtility.HtmlEncode(row("ptc_ptname").ToString) & "' data-mobile='" & HttpUtility.HtmlEncode(row("ptc_Mobile").ToString) & "' data-sex='" & HttpUtility.HtmlEncode(row("ptc_Sex").ToString) & "' data-age='" & HttpUtility.HtmlEncode(row("ptAge").ToString) & "' value='" & HttpUtility.HtmlEncode(row("pt_no").ToString) & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnItemType' value='G' />")
                             sb.AppendLine("<input type='hidden' id='hdnStatus' value='" & row("TSC_CHECKED") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnDocCode' value='" & row("DoCode") & "' />")
                             sb.AppendLine("<input type='hidden' id='hdnReject' value='" & row("REJECTSTATUS") & "' />")
-                            sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & row("REJECTREASON") & "' />")
+                            sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & HttpUtility.HtmlEncode(row("REJECTREASON")) & "' />")
                             sb.AppendLine("</td>")
                             If IsDBNull(row("REJECTSTATUS")) = False Then
                                 sb.AppendLine("<td style='white-space:initial;width:8%'>" & row("REJECTSTATUS") & "</td>")
@@ -404,12 +404,12 @@ Partial Class NS_ProcedureRequestStatus
                         sb.AppendLine("<input type='hidden' id='hdnProcCodeSub' value='" & row("tsc_pdcodesub") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnScanNo' value='" & row("SCAN_NO") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnType' value='" & row("TYPE") & "' />")
-                        sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & row("ptc_ptname").ToString & "' data-mobile='" & row("ptc_Mobile").ToString & "' data-sex='" & row("ptc_Sex").ToString & "' data-age='" & row("ptAge").ToString & "' value='" & row("pt_no").ToString & "' />")
+                        sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & HttpUtility.HtmlEncode(row("ptc_ptname").ToString) & "' data-mobile='" & HttpUtility.HtmlEncode(row("ptc_Mobile").ToString) & "' data-sex='" & HttpUtility.HtmlEncode(row("ptc_Sex").ToString) & "' data-age='" & HttpUtility.HtmlEncode(row("ptAge").ToString) & "' value='" & HttpUtility.HtmlEncode(row("pt_no").ToString) & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnItemType' value='S' />")
                         sb.AppendLine("<input type='hidden' id='hdnStatus' value='" & row("TSC_CHECKED") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnDocCode' value='" & row("DoCode") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnReject' value='" & row("REJECTSTATUS") & "' />")
-                        sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & row("REJECTREASON") & "' />")
+                        sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & HttpUtility.HtmlEncode(row("REJECTREASON")) & "' />")
                         sb.AppendLine("</td>")
                         If Request("From") = "RPT" Then
                             sb.AppendLine("<td style='white-space:initial' class='rptState'></td>")
@@ -418,7 +418,7 @@ Partial Class NS_ProcedureRequestStatus
                             sb.AppendLine("<td style='white-space:initial'></td>")
                             sb.AppendLine("<td style='white-space:initial'></td>")
                         End If
-                        sb.AppendLine("<td style='white-space:initial'><label id='subindx'>(" & subIndx & ")</label> &nbsp;&nbsp;" & row("SUBPDC_DESC") & "</td>")
+                        sb.AppendLine("<td style='white-space:initial'><label id='subindx'>(" & subIndx & ")</label> &nbsp;&nbsp;" & HttpUtility.HtmlEncode(row("SUBPDC_DESC")) & "</td>")
                         If IsDBNull(row("REJECTSTATUS")) = False Then
                             sb.AppendLine("<td style='white-space:initial;width:8%'>" & row("REJECTSTATUS") & "</td>")
                         Else
@@ -445,25 +445,25 @@ Partial Class NS_ProcedureRequestStatus
                         sb.AppendLine("<td style='white-space:initial'><label id='slindx'>" & mainIndx & "</label>")
                         sb.AppendLine("</td>")
                         If Request("From") = "RPT" Then
-                            sb.AppendLine("<td style='white-space:initial' class='rptState'>" & row("pt_no") & "</td>")
-                            sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & row("ptc_ptname") & "</td>")
+                            sb.AppendLine("<td style='white-space:initial' class='rptState'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                            sb.AppendLine("<td style='white-space:initial;width:10%' class='rptState'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                         Else
-                            sb.AppendLine("<td style='white-space:initial'>" & row("pt_no") & "</td>")
-                            sb.AppendLine("<td style='white-space:initial;width:10%'>" & row("ptc_ptname") & "</td>")
+                            sb.AppendLine("<td style='white-space:initial'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                            sb.AppendLine("<td style='white-space:initial;width:10%'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                         End If
-                        sb.AppendLine("<td style='white-space:initial'>" & row("SUBPDC_DESC"))
+                        sb.AppendLine("<td style='white-space:initial'>" & HttpUtility.HtmlEncode(row("SUBPDC_DESC")))
                         sb.AppendLine("<input type='hidden' id='hdnBillSerial' value='" & row("BMC_SLNO") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnBmcCount'  value='" & row("BMC_CNT") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnProcCode' value='" & row("pd_code") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnProcCodeSub' value='" & row("tsc_pdcodesub") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnScanNo' value='" & row("SCAN_NO") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnType' value='" & row("TYPE") & "' />")
-                        sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & row("ptc_ptname").ToString & "' data-mobile='" & row("ptc_Mobile").ToString & "' data-sex='" & row("ptc_Sex").ToString & "' data-age='" & row("ptAge").ToString & "' value='" & row("pt_no").ToString & "' />")
+                        sb.AppendLine("<input type='hidden' id='hdnPatientNo' data-name='" & HttpUtility.HtmlEncode(row("ptc_ptname").ToString) & "' data-mobile='" & HttpUtility.HtmlEncode(row("ptc_Mobile").ToString) & "' data-sex='" & HttpUtility.HtmlEncode(row("ptc_Sex").ToString) & "' data-age='" & HttpUtility.HtmlEncode(row("ptAge").ToString) & "' value='" & HttpUtility.HtmlEncode(row("pt_no").ToString) & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnItemType' value='S' />")
                         sb.AppendLine("<input type='hidden' id='hdnStatus' value='" & row("TSC_CHECKED") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnDocCode' value='" & row("DoCode") & "' />")
                         sb.AppendLine("<input type='hidden' id='hdnReject' value='" & row("REJECTSTATUS") & "' />")
-                        sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & row("REJECTREASON") & "' />")
+                        sb.AppendLine("<input type='hidden' id='hdnRejectReason' value='" & HttpUtility.HtmlEncode(row("REJECTREASON")) & "' />")
                         sb.AppendLine("</td>")
                         If IsDBNull(row("REJECTSTATUS")) = False Then
                             sb.AppendLine("<td style='white-space:initial;width:8%'>" & row("REJECTSTATUS") & "</td>")
@@ -632,13 +632,13 @@ Partial Class NS_ProcedureRequestStatus
                             sb.AppendLine("<td><label id='slindx'>" & mainIndx & "</label>")
                             sb.AppendLine("</td>")
                             If Request("From") = "RPT" Then
-                                sb.AppendLine("<td class='rptState'>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td class='rptState'>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td class='rptState'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td class='rptState'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             Else
-                                sb.AppendLine("<td>" & row("pt_no") & "</td>")
-                                sb.AppendLine("<td>" & row("ptc_ptname") & "</td>")
+                                sb.AppendLine("<td>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                                sb.AppendLine("<td>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                             End If
-                            sb.AppendLine("<td style='font-weight:bold;'>" & row("PDC_DESC") & "</td>")
+                            sb.AppendLine("<td style='font-weight:bold;'>" & HttpUtility.HtmlEncode(row("PDC_DESC")) & "</td>")
                             sb.AppendLine("<td>" & row("result") & "</td>")
                             If IsDBNull(row("prd_date")) = False Then
                                 sb.AppendLine("<td>" & genFun.GetDateString(row("prd_date"), "dd/MM/yyyy hh:mm:ss tt") & "</td>")
@@ -710,7 +710,7 @@ Partial Class NS_ProcedureRequestStatus
                             sb.AppendLine("<td></td>")
                             sb.AppendLine("<td></td>")
                         End If
-                        sb.AppendLine("<td><label id='subindx'>(" & subIndx & ")</label> &nbsp;&nbsp;" & row("SUBPDC_DESC") & "</td>")
+                        sb.AppendLine("<td><label id='subindx'>(" & subIndx & ")</label> &nbsp;&nbsp;" & HttpUtility.HtmlEncode(row("SUBPDC_DESC")) & "</td>")
                         sb.AppendLine("<td>" & row("result") & "</td>")
                         sb.AppendLine("<td></td>")
                         sb.AppendLine("<td></td>")
@@ -727,14 +727,14 @@ Partial Class NS_ProcedureRequestStatus
                         sb.AppendLine("<td><label id='slindx'>" & mainIndx & "</label>")
                         sb.AppendLine("</td>")
                         If Request("From") = "RPT" Then
-                            sb.AppendLine("<td class='rptState'>" & row("pt_no") & "</td>")
-                            sb.AppendLine("<td class='rptState'>" & row("ptc_ptname") & "</td>")
+                            sb.AppendLine("<td class='rptState'>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                            sb.AppendLine("<td class='rptState'>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                         Else
-                            sb.AppendLine("<td>" & row("pt_no") & "</td>")
-                            sb.AppendLine("<td>" & row("ptc_ptname") & "</td>")
+                            sb.AppendLine("<td>" & HttpUtility.HtmlEncode(row("pt_no")) & "</td>")
+                            sb.AppendLine("<td>" & HttpUtility.HtmlEncode(row("ptc_ptname")) & "</td>")
                         End If
 
-                        sb.AppendLine("<td>" & row("SUBPDC_DESC") & "</td>")
+                        sb.AppendLine("<td>" & HttpUtility.HtmlEncode(row("SUBPDC_DESC")) & "</td>")
                         sb.AppendLine("<td>" & row("result") & "</td>")
                         If IsDBNull(row("prd_date")) = False Then
                             sb.AppendLine("<td>" & genFun.GetDateString(row("prd_date"), "dd/MM/yyyy hh:mm:ss tt") & "</td>")

@@ -32,6 +32,7 @@ Public Class ProcedureRequestStatusTests
         Dim html = GetText(SignedInClient(), PagePath & "?Callfrom=NSTab&NS_Code=NS3&Ou_Code=OU3")
         Assert.Equal({"Chest X-Ray"}, Procedures(html))
         Assert.Contains("<input type='hidden' id='hdnRejectReason' value='Patient moved' />", html)
+        Assert.Equal("John D'Souza", WebUtility.HtmlDecode(Regex.Match(html, "id='hdnPatientNo' data-name='([^']*)'").Groups(1).Value))
         Assert.Matches("name=""txtNursingStation""[^>]*value=""Day Care""", html)
         Assert.Matches("name=""hdnNursingStation""[^>]*value=""NS3""", html)
         Assert.DoesNotMatch("name=""txtNursingStation""[^>]*value=", GetText(SignedInClient(), PagePath & "?Callfrom=NSTab&NS_Code=NS2&Ou_Code=OU2"))
@@ -86,7 +87,7 @@ Public Class ProcedureRequestStatusTests
         Dim html = Search(SignedInClient(), "", "chkAll", "on")
         Assert.DoesNotContain("Requested User", html)
         Assert.Equal({"Complete Blood Count", "Haemoglobin", "White Cell Count", "Chest X-Ray", "Liver Function Test", "Alanine Transaminase", "Aspartate Transaminase", "Chest X-Ray"}, Procedures(html))
-        Assert.Equal({"2", "MR00000002", "Mary Thomas", "Chest X-Ray", "Result Completed", ""}, Rows(html)(4).Take(6))
+        Assert.Equal({"2", "MR00000002", "Mary Thomas <Baby>", "Chest X-Ray", "Result Completed", ""}, Rows(html)(4).Take(6))
     End Sub
 
     <Theory>

@@ -42,7 +42,7 @@ Public Module Site
         Dim table = html.Substring(start, html.IndexOf("</table>", start) - start)
         Return Regex.Matches(table, "<tr[^>]*>(.*?)</tr>", RegexOptions.Singleline).
             Select(Function(row) Regex.Matches(row.Groups(1).Value, "<t[dh][^>]*>(.*?)</t[dh]>", RegexOptions.Singleline).
-                Select(Function(cell) Regex.Replace(Regex.Replace(cell.Groups(1).Value, "<[^>]+>|&nbsp;", " "), "\s+", " ").Trim).ToArray).ToList
+                Select(Function(cell) WebUtility.HtmlDecode(Regex.Replace(Regex.Replace(cell.Groups(1).Value, "<[^>]+>|&nbsp;", " "), "\s+", " ").Trim)).ToArray).ToList
     End Function
 
     ''' <summary>The procedure column of each row.</summary>

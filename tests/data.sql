@@ -5,7 +5,7 @@ INSERT INTO users VALUES ('U1', 'Anna Nurse'), ('U2', 'Ben Clerk');
 INSERT INTO doctor VALUES ('D1', 'Dr.', 'Asha Menon', 'MBBS, MD');
 INSERT INTO patient VALUES
     ('MR00000001', 'John D''Souza', '5550001', 'M', '1980-05-01'),
-    ('MR00000002', 'Mary Thomas', '5550002', 'F', '1990-01-01'),
+    ('MR00000002', 'Mary Thomas <Baby>', '5550002', 'F', '1990-01-01'),
     ('MR00000003', 'Old Patient', '5550003', 'M', '1950-01-01');
 INSERT INTO procedure VALUES ('CBC', 'Complete Blood Count', 'L'), ('LFT', 'Liver Function Test', 'L'), ('XRAY', 'Chest X-Ray', 'R');
 INSERT INTO subtest VALUES ('CBC', 'HB', 'Haemoglobin'), ('CBC', 'WBC', 'White Cell Count'),
