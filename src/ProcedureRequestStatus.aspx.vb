@@ -150,7 +150,7 @@ Partial Class NS_ProcedureRequestStatus
                 RunScript("$('#txtPatientID').val('" & HttpUtility.JavaScriptStringEncode(txtPatientID.Value) & "');", False)
             End If
 
-            txtPatientName.Value = txtPatientName.Value.Replace("'", "''")
+            Dim sPatientName As String = txtPatientName.Value.Replace("'", "''")
             If txtDateFrom.Value <> "" Then
                 If genFun.ConvertToDate(txtDateFrom.Value.Trim, dtFrom, "dd/MM/yyyy") = False Then
                     RunScript("ShowError('Error','Invalid From Date');", False)
@@ -176,11 +176,11 @@ Partial Class NS_ProcedureRequestStatus
             End If
 
             If Not chkAll.Checked Then
-                dt = nsPrBll.GetItems(txtPatientID.Value.Trim, txtPatientName.Value.Trim,
+                dt = nsPrBll.GetItems(txtPatientID.Value.Trim, sPatientName.Trim,
                                   rdoSearchType.SelectedValue, dtFrom, dtTo, hdnNursingStation.Value.Trim,
                                   hdnUser.Value.Trim, CInt(cmbStatus.Value), "", OUCode, NSCode, Request("Callfrom"))
             ElseIf chkAll.Checked Then
-                dt = invBll.GetResults(Request("Docode"), txtPatientID.Value.Trim, txtPatientName.Value.Trim,
+                dt = invBll.GetResults(Request("Docode"), txtPatientID.Value.Trim, sPatientName.Trim,
                                   rdoSearchType.SelectedValue, dtFrom, dtTo, CInt(cmbStatus.Value),
                                   hdnNursingStation.Value.Trim, "NS",
                                   Nothing, Request("Callfrom"), "Nursing_Tab", "ALL", "")
@@ -593,7 +593,7 @@ Partial Class NS_ProcedureRequestStatus
                 RunScript("ShowError('Error','From Date should be less than or equal to To Date');", False)
                 Exit Sub
             End If
-            dt = nsPrBll.GetItems(txtPatientID.Value.Trim, txtPatientName.Value.Trim,
+            dt = nsPrBll.GetItems(txtPatientID.Value.Trim, txtPatientName.Value.Trim.Replace("'", "''"),
                                   rdoSearchType.SelectedValue, dtFrom, dtTo, hdnNursingStation.Value.Trim,
                                   hdnUser.Value.Trim, "1", "", "", "", "")
             dt.Columns.Add("Status")

@@ -90,6 +90,14 @@ Public Class ProcedureRequestStatusTests
         Assert.Equal({"2", "MR00000002", "Mary Thomas <Baby>", "Chest X-Ray", "Result Completed", ""}, Rows(html)(4).Take(6))
     End Sub
 
+    ' A search that comes back as the whole page leaves the patient name in its box as typed.
+    <Fact>
+    Public Sub Search_FullPostback_KeepsTheNameAsTyped()
+        Dim html = Search(SignedInClient(), "", "txtPatientName", "d'souza", "ScriptManager1", Nothing, "__ASYNCPOST", Nothing)
+        Dim box = Regex.Match(html, "<input[^>]* name=""txtPatientName""[^>]*>").Value
+        Assert.Equal("d'souza", WebUtility.HtmlDecode(Regex.Match(box, " value=""([^""]*)""").Groups(1).Value))
+    End Sub
+
     <Theory>
     <InlineData("")>
     <InlineData("d'souza")>
