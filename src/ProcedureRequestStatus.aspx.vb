@@ -165,7 +165,7 @@ Partial Class NS_ProcedureRequestStatus
                 End If
             End If
 
-            If dtFrom > dtTo Then
+            If dtTo <> Date.MinValue AndAlso dtFrom > dtTo Then
                 RunScript("ShowError('Error','From Date should be less than or equal to To Date');", False)
                 Return False
             End If
@@ -237,7 +237,7 @@ Partial Class NS_ProcedureRequestStatus
                         tdState = ""
                     End If
                     ' Added 02/01/2023 Toggle using grouping
-                    If Request("Callfrom") = "NSTab" Then
+                    If Request("Callfrom") = "NSTab" AndAlso sBill <> sPdCode & "|" & row("pt_no") & "|" & row("bmc_slno").ToString Then
                         mainIndx = mainIndx + 1
 
                         If row("pd_Code") <> row("TSC_PDCODESUB").ToString Then
@@ -589,7 +589,7 @@ Partial Class NS_ProcedureRequestStatus
                 End If
             End If
 
-            If dtFrom > dtTo Then
+            If dtTo <> Date.MinValue AndAlso dtFrom > dtTo Then
                 RunScript("ShowError('Error','From Date should be less than or equal to To Date');", False)
                 Exit Sub
             End If
@@ -764,6 +764,7 @@ Partial Class NS_ProcedureRequestStatus
             divPendingItemList.InnerHtml = sb.ToString
         Catch ex As Exception
             genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to Load Pending List');", False)
         End Try
     End Sub
     <System.Web.Services.WebMethod()>

@@ -22,7 +22,7 @@ Public Class ProcedureRequestStatusTests
     <InlineData("?Module=NS", "Complete Blood Count|White Cell Count")>
     <InlineData("?From=NSAB&NSCODE=NS1", "Complete Blood Count|Haemoglobin")>
     <InlineData("?From=NSPANIC&NSCODE=NS1", "Chest X-Ray")>
-    <InlineData("?Callfrom=NSTab&NS_Code=NS2&Ou_Code=OU2", "Liver Function Test|Alanine Transaminase|Liver Function Test|Aspartate Transaminase")>
+    <InlineData("?Callfrom=NSTab&NS_Code=NS2&Ou_Code=OU2", "Liver Function Test|Alanine Transaminase|Aspartate Transaminase")>
     Public Sub OpenWithQuery_ShowsItsProcedures(query As String, expected As String)
         Assert.Equal(expected.Split("|"c), Procedures(GetText(SignedInClient(), PagePath & query)))
     End Sub
