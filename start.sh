@@ -27,7 +27,7 @@ if ! su postgres -c "psql -tAc \"SELECT 1 FROM pg_database WHERE datname = 'proc
     PGPASSWORD=procedurestatus psql -q -h 127.0.0.1 -U procedurestatus -d procedurestatus -v ON_ERROR_STOP=1 -f src/App_Data/Schema.sql
 fi
 
-for pid in "$run"/*.pid; do [ -f "$pid" ] && kill "$(cat "$pid")" 2>/dev/null; rm -f "$pid"; done
+for pid in "$run"/*.pid; do [ -f "$pid" ] && kill "$(cat "$pid")" 2>/dev/null || true; rm -f "$pid"; done
 sleep 1
 nohup fastcgi-mono-server4 /applications=/:"$root/src/" /socket=tcp:127.0.0.1:$FASTCGI_PORT \
     >"$run/fastcgi.log" 2>&1 & echo $! >"$run/fastcgi.pid"
