@@ -548,9 +548,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnBillSerial(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("BMC_SLNO"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -565,9 +563,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnBmcCount(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("BMC_CNT"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -582,9 +578,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnProcCode(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("pd_code"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -599,9 +593,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnProcCodeSub(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("tsc_pdcodesub"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -616,9 +608,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnScanNo(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("SCAN_NO"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -633,9 +623,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBindingRowhdnType(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = System.Convert.ToString(Me.Eval("TYPE"), CultureInfo.CurrentCulture)
         End Sub
 
